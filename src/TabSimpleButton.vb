@@ -1,0 +1,303 @@
+Imports System.Resources
+Imports LMUtilRes10
+
+Public Class TabSimpleButton
+
+    Public m_objwrp As LMHypKernelWrp10.CLMObject
+    Public m_obj As OBJSimpleButton
+    Public m_kernel As LMHypKernelWrp10.CLMKernel
+    Public lang As String
+    Public slang As String
+    ''' <summary>
+    ''' Reset clears this before Init, and the change handlers return early while it is False.
+    ''' Filling the controls then does not record undo steps or write back to the object.
+    ''' </summary>
+    Dim m_blnInitDone As Boolean
+
+    Dim OpenFile As LMWebCreatorKernelRes10.ClassOpenFile
+    Dim ResMan As ResourceManager
+
+    Public Sub New()
+        InitializeComponent()
+        AddHandler ButPrjH1.Click, AddressOf ButPrjH1_Click
+    End Sub
+
+    Public Class cItem 'objet ayant 2 propriétés : item text (ce qui apparait dans la combo) et item value (ce qui est récupéré)
+        Public text As String 'text item
+        Public value As String 'value item
+
+        Public Overrides Function ToString() As String
+            Return Me.text
+        End Function
+
+        Public Sub New(ByVal t As String, ByVal v As String)
+            Me.text = t
+            Me.value = v
+        End Sub
+    End Class
+    ''' <summary>
+    ''' Rebinds the panel to another button and refills the controls from it.
+    ''' </summary>
+    Public Sub Reset(ByVal objmanage As OBJSimpleButton, ByVal obj As LMHypKernelWrp10.CLMObject)
+        m_blnInitDone = False
+        m_obj = objmanage
+        m_objwrp = obj
+        Init()
+    End Sub
+
+    Private Sub RedrawPage()
+        m_obj.ReGenerate()
+    End Sub
+
+    ''' <summary>
+    ''' Also reflects the size change, for edits that can alter the button's dimensions.
+    ''' </summary>
+    Private Sub RedrawObject()
+        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+        m_kernel.ReflectSizeChange(m_objwrp.objectname)
+        m_obj.ReGenerate()
+    End Sub
+
+    Private Sub setButtonSizeSelectionIndex()
+        Dim val As String = ""
+
+        Select Case m_obj.m_buttonSize
+            Case OBJSimpleButton.ButtonSize.CUSTOM : val = ResMan.GetObject("RES_CUSTOM")
+            Case OBJSimpleButton.ButtonSize.VERY_SMALL : val = ResMan.GetObject("RES_VERY_SMALL")
+            Case OBJSimpleButton.ButtonSize.SMALL : val = ResMan.GetObject("RES_SMALL")
+            Case OBJSimpleButton.ButtonSize.NORMAL : val = ResMan.GetObject("RES_NORMAL")
+            Case OBJSimpleButton.ButtonSize.BIG : val = ResMan.GetObject("RES_BIG")
+            Case OBJSimpleButton.ButtonSize.VERY_BIG : val = ResMan.GetObject("RES_VERY_BIG")
+        End Select
+
+        ' If no item equals the text for the current size, the first item is selected.
+        Dim indexFound As Integer = 0
+        For i As Integer = 0 To ButtonSizeSelection.Items.Count - 1
+            If ButtonSizeSelection.Items(i) = val Then
+                indexFound = i
+                Exit For
+            End If
+        Next
+        ButtonSizeSelection.SelectedIndex = indexFound
+    End Sub
+
+    Private Sub setButtonSizeSelection()
+        Dim val As String = ""
+        Dim value As Integer = 0
+        ' The size is matched on the displayed resource text, so the list items must equal these
+        ' strings. If none matches, value stays 0.
+        Select Case ButtonSizeSelection.Items(ButtonSizeSelection.SelectedIndex)
+            Case ResMan.GetObject("RES_CUSTOM") : value = OBJSimpleButton.ButtonSize.CUSTOM
+            Case ResMan.GetObject("RES_VERY_SMALL") : value = OBJSimpleButton.ButtonSize.VERY_SMALL
+            Case ResMan.GetObject("RES_SMALL") : value = OBJSimpleButton.ButtonSize.SMALL
+            Case ResMan.GetObject("RES_NORMAL") : value = OBJSimpleButton.ButtonSize.NORMAL
+            Case ResMan.GetObject("RES_BIG") : value = OBJSimpleButton.ButtonSize.BIG
+            Case ResMan.GetObject("RES_VERY_BIG") : value = OBJSimpleButton.ButtonSize.VERY_BIG
+        End Select
+        m_obj.setButtonSize(value)
+    End Sub
+
+    Private Sub txtRaised_KeyUp(sender As Object, e As KeyEventArgs) Handles txtRaised.KeyUp
+        If e.KeyCode = Keys.Enter Then
+            ' Enter commits through the same path as leaving the box.
+            txtRaised_LostFocus(Nothing, Nothing)
+        End If
+
+        ' Escape drops the edit and restores the stored text, with the caret at the end.
+        If e.KeyCode = Keys.Escape Then
+            txtRaised.Text = m_obj.m_text
+            txtRaised.SelectionStart = txtRaised.Text.Length
+        End If
+    End Sub
+
+    Private Sub txtRaised_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRaised.GotFocus
+        txtRaised.Text = m_obj.m_text
+    End Sub
+
+    Private Sub txtRaised_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRaised.LostFocus
+        Try
+            ' Unchanged text returns here so that leaving the box records no empty undo step.
+            If m_obj.m_text = txtRaised.Text Then Exit Sub
+            m_kernel.PushUndoModifyObject(m_objwrp, False)
+            m_obj.m_text = txtRaised.Text
+            RedrawObject()
+        Catch
+        End Try
+    End Sub
+    Private Sub UCStyleCSS1_SettingChanged() Handles UCStyleCSS1.SettingChanged
+
+
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_obj.m_Color = UCStyleCSS1.Couleur
+        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+        m_obj.ReGenerate()
+
+    End Sub
+    Private Sub UCBorderStyleCSS_SettingChanged() Handles UCBorderStyleCSS.SettingChanged
+
+
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+
+        m_obj.m_BorderColor = UCBorderStyleCSS.Couleur
+        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+        m_obj.ReGenerate()
+
+    End Sub
+
+    Private Sub UcLibColorActive_SettingChanged()
+
+
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+        m_obj.ReGenerate()
+    End Sub
+    Private Sub ComboBox1_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles IconSelectionComboBox.DrawItem
+        e.DrawBackground()
+        Dim fontIcon As Font = New Font("FontAwesome", 16, FontStyle.Regular, GraphicsUnit.Point, 0)
+        ' Index is -1 when there is no item to draw.
+        If e.Index <> -1 Then
+            ' Each item's text is drawn in the icon font, so it shows as a glyph.
+            e.Graphics.DrawString(Me.IconSelectionComboBox.Items(e.Index).ToString(), _
+                                  fontIcon, _
+                                  System.Drawing.Brushes.Black, _
+                                  e.Bounds.X, e.Bounds.Y + 2)
+        End If
+    End Sub
+
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IconSelectionComboBox.SelectedIndexChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_obj.m_iconClassName = IconSelectionComboBox.SelectedItem.Name
+
+
+        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+        m_obj.ReGenerate()
+    End Sub
+
+    Private Sub IconColorSelection_SettingChanged() Handles IconColorSelection.SettingChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        m_obj.m_iconColor = IconColorSelection.Couleur
+
+
+        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+        m_obj.ReGenerate()
+    End Sub
+
+    Private Sub IconPositionSelection_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IconPositionSelection.SelectedIndexChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        ' The list index is stored directly, so the item order must match the position values of
+        ' the object.
+        m_obj.m_textPos = IconPositionSelection.SelectedIndex
+        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+        m_obj.ReGenerate()
+    End Sub
+
+    Private Sub IconSizeSelection_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IconSizeSelection.SelectedIndexChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        ' The list index is zero-based and sizes start at 1: index 0 stores size 1.
+        m_obj.setIconSize(IconSizeSelection.SelectedIndex + 1)
+
+        RedrawObject()
+    End Sub
+
+    Private Sub butFNSelUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butFNSelUp.Click
+        Dim newvalue As String = OpenFile.GetImageFile(Me.Parent, txtFilename.Text, True)
+        ' An empty result or the same path is treated as no change, so no undo step is recorded.
+        If newvalue = "" Then Exit Sub
+        If newvalue = txtFilename.Text Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        txtFilename.Text = newvalue
+        m_obj.m_iconImgSrc = txtFilename.Text
+        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+        m_obj.ReGenerate()
+    End Sub
+
+    Private Sub LibraryRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LibraryRadio.CheckedChanged
+        If Not m_blnInitDone Then Exit Sub
+        ' CheckedChanged also fires on the radio being unchecked. Only the checked one acts, so a
+        ' switch records one undo step.
+        If Me.LibraryRadio.Checked Then
+            m_kernel.PushUndoModifyObject(m_objwrp, False)
+            IconPanel.Visible = True
+            IconSizeSelection.Visible = True
+            iconSizeLabel.Visible = True
+
+            ImagePanel.Visible = False
+
+            IconSelectionComboBox.Visible = True
+            IconColorSelection.Visible = True
+            m_obj.m_iconType = OBJSimpleButton.IconType.ICON
+
+
+            m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+            m_obj.ReGenerate()
+
+        End If
+    End Sub
+
+    Private Sub ImageRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageRadio.CheckedChanged
+        If Not m_blnInitDone Then Exit Sub
+        If Me.ImageRadio.Checked Then
+            m_kernel.PushUndoModifyObject(m_objwrp, False)
+            IconPanel.Visible = True
+            IconSizeSelection.Visible = True
+            iconSizeLabel.Visible = True
+
+            ImagePanel.Visible = True
+            IconSelectionComboBox.Visible = False
+            IconColorSelection.Visible = False
+            m_obj.m_iconType = OBJSimpleButton.IconType.IMAGE
+
+
+            m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+            m_obj.ReGenerate()
+            ' Switching to an image with no source opens the file picker at once. If it is
+            ' cancelled, the type stays IMAGE with an empty source.
+            If m_obj.m_iconImgSrc = "" Then butFNSelUp_Click(sender, e)
+        End If
+    End Sub
+
+
+    Private Sub NoneRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NoneRadio.CheckedChanged
+        If Not m_blnInitDone Then Exit Sub
+        If Me.NoneRadio.Checked Then
+            m_kernel.PushUndoModifyObject(m_objwrp, False)
+            IconPanel.Visible = False
+            IconSizeSelection.Visible = False
+            iconSizeLabel.Visible = False
+
+            m_obj.m_iconType = OBJSimpleButton.IconType.NONE
+            m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+            m_obj.ReGenerate()
+        End If
+    End Sub
+
+    Private Sub ButtonSizeSelection_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSizeSelection.SelectedIndexChanged
+        If Not m_blnInitDone Then Exit Sub
+        ' The undo snapshot is taken before setButtonSizeSelection changes the object, so one undo
+        ' step restores the old button size.
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        setButtonSizeSelection()
+        ' Index is m_iconSize minus one, so icon size 1 shows as index 0. It is read back after
+        ' setButtonSize so the icon size list follows the object.
+        IconSizeSelection.SelectedIndex = m_obj.m_iconSize - 1
+
+        RedrawObject()
+        ' The size may have changed, so the floating boxes around the object are placed again.
+        m_kernel.PlaceFloatingBoxs()
+
+    End Sub
+
+    Private Sub BorderThicknessComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BorderThicknessComboBox.SelectedIndexChanged
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
+        ' The thickness is stored as the item's text.
+        m_obj.m_BorderThickness = BorderThicknessComboBox.SelectedItem.ToString()
+        RedrawObject()
+        m_kernel.PlaceFloatingBoxs()
+    End Sub
+
+End Class
