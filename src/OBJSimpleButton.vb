@@ -75,6 +75,19 @@ Partial Public Class OBJSimpleButton
     Public m_buttonSize As Integer = 3
     Public m_text As String = ""
 
+    Public Sub New(objwrp As LMHypKernelWrp10.CLMObject)
+        m_objectwrp = objwrp
+        Dim widths() As Integer = {60, 80, 100, 130, 160}
+        Dim heights() As Integer = {50, 66, 84, 110, 136}
+        For size As Integer = ButtonSize.VERY_SMALL To ButtonSize.VERY_BIG
+            buttonWidths.Add(size, widths(size - 1))
+            buttonHeights.Add(size, heights(size - 1))
+            ' fa-Nx draws the glyph N times the 14px FontAwesome base size.
+            iconImgWidths.Add(size, 14 * size)
+        Next
+        m_netcomclass = New SimpleButtonPropertyClass(objwrp, Me)
+    End Sub
+
     Protected Overloads Overrides Function BuildHTMLString(Optional rgbString As String = "") As String
         Dim baseClassHTML As String = "btn btn-default"
         Dim textHTML As String = "<div>" & m_text & "</div>"
@@ -269,4 +282,38 @@ Partial Public Class OBJSimpleButton
     Sub setIconSize(iconSize As IconSize)
         m_iconSize = iconSize
     End Sub
+
+    ''' <summary>
+    ''' A size other than CUSTOM also sets the object's size and the icon size of the same name.
+    ''' </summary>
+    Sub setButtonSize(size As ButtonSize)
+        m_buttonSize = size
+        If size = ButtonSize.CUSTOM Then Exit Sub
+        m_objectwrp.width = buttonWidths(size)
+        m_objectwrp.height = buttonHeights(size)
+        setIconSize(CType(size, IconSize))
+    End Sub
+
+    Function getCSSBgColor() As String
+        Return "#" & Me.ObjectName & " {background-color: " & GlobalColors.ToCSS(m_Color) & ";}"
+    End Function
+
+    Function getCSSIconBgColor() As String
+        Return "#" & Me.ObjectName & " > div > i {color: " & GlobalColors.ToCSS(m_iconColor) & ";}"
+    End Function
+
+    Function getCSSBorder() As String
+        Return "#" & Me.ObjectName & " {border: " & m_BorderThickness & "px solid " & GlobalColors.ToCSS(m_BorderColor) & ";}"
+    End Function
+
+    Function isBorderTransparent() As Boolean
+        Return GlobalColors.ToCSS(m_BorderColor) = "transparent"
+    End Function
+
+    ''' <summary>
+    ''' The exported page finds the image beside it; the preview reads it where it is.
+    ''' </summary>
+    Function GetImageFilenameForHTML(forExport As Boolean) As String
+        Return If(forExport, Path.GetFileName(m_iconImgSrc), m_iconImgSrc)
+    End Function
 End Class

@@ -105,6 +105,7 @@ Partial Public Class SimpleButtonPropertyClass
             Return m_ResButtonSize(m_jQButton.m_buttonSize)
         End Get
         Set(value As String)
+            m_jQButton.setButtonSize(Array.IndexOf(m_ResButtonSize, value))
         End Set
     End Property
 
@@ -125,6 +126,13 @@ Partial Public Class SimpleButtonPropertyClass
 
         Public Overrides Function GetStandardValuesExclusive(context As ITypeDescriptorContext) As Boolean
             Return True
+        End Function
+
+        ''' <summary>
+        ''' The labels that Init filled, in the order of the OBJSimpleButton.ButtonSize values.
+        ''' </summary>
+        Public Overrides Function GetStandardValues(context As ITypeDescriptorContext) As StandardValuesCollection
+            Return New StandardValuesCollection(CType(context.Instance, SimpleButtonPropertyClass).m_ResButtonSize.Where(Function(label) label IsNot Nothing).ToArray())
         End Function
     End Class
 

@@ -45,6 +45,83 @@ Public Class TabSimpleButton
         Init()
     End Sub
 
+    ''' <summary>
+    ''' Fills every control from m_obj. The lists hold the resource texts in the order of the
+    ''' object's values, which the change handlers rely on.
+    ''' </summary>
+    Private Sub Init()
+        ResMan = New ResourceManager("LMSimpleButton.strings", Me.GetType().Assembly)
+        OpenFile = New LMWebCreatorKernelRes10.ClassOpenFile()
+
+        txtRaised.Text = m_obj.m_text
+        UCStyleCSS1.Couleur = m_obj.m_Color
+        UCBorderStyleCSS.Couleur = m_obj.m_BorderColor
+        IconColorSelection.Couleur = m_obj.m_iconColor
+
+        FillList(IconPositionSelection, "RES_NO_TEXT", "RES_BOTTOM", "RES_TOP")
+        IconPositionSelection.SelectedIndex = m_obj.m_textPos
+        FillList(IconSizeSelection, "RES_VERY_SMALL", "RES_SMALL", "RES_NORMAL", "RES_BIG", "RES_VERY_BIG")
+        IconSizeSelection.SelectedIndex = m_obj.m_iconSize - 1
+        FillList(ButtonSizeSelection, "RES_CUSTOM", "RES_VERY_SMALL", "RES_SMALL", "RES_NORMAL", "RES_BIG", "RES_VERY_BIG")
+        setButtonSizeSelectionIndex()
+
+        BorderThicknessComboBox.Items.Clear()
+        BorderThicknessComboBox.Items.AddRange({"0", "1", "2", "3", "4", "5"})
+        BorderThicknessComboBox.Text = m_obj.m_BorderThickness
+
+        ' FontAwesome 4 names, each with its code behind the F.
+        Dim icons(,) As String = {{"fa-user", "007"}, {"fa-envelope", "0e0"}, {"fa-phone", "095"}, {"fa-home", "015"},
+                                  {"fa-search", "002"}, {"fa-star", "005"}, {"fa-heart", "004"}, {"fa-shopping-cart", "07a"},
+                                  {"fa-info-circle", "05a"}, {"fa-download", "019"}}
+        IconSelectionComboBox.Items.Clear()
+        For i As Integer = 0 To icons.GetUpperBound(0)
+            IconSelectionComboBox.Items.Add(New IconSelection(icons(i, 0), icons(i, 1)))
+            If icons(i, 0) = m_obj.m_iconClassName Then IconSelectionComboBox.SelectedIndex = i
+        Next
+
+        LibraryRadio.Checked = m_obj.m_iconType = OBJSimpleButton.IconType.ICON
+        ImageRadio.Checked = m_obj.m_iconType = OBJSimpleButton.IconType.IMAGE
+        NoneRadio.Checked = m_obj.m_iconType = OBJSimpleButton.IconType.NONE
+        Dim hasIcon As Boolean = m_obj.m_iconType <> OBJSimpleButton.IconType.NONE
+        IconPanel.Visible = hasIcon
+        IconSizeSelection.Visible = hasIcon
+        iconSizeLabel.Visible = hasIcon
+        ImagePanel.Visible = m_obj.m_iconType = OBJSimpleButton.IconType.IMAGE
+        IconSelectionComboBox.Visible = m_obj.m_iconType = OBJSimpleButton.IconType.ICON
+        IconColorSelection.Visible = m_obj.m_iconType = OBJSimpleButton.IconType.ICON
+        txtFilename.Text = m_obj.m_iconImgSrc
+
+        m_blnInitDone = True
+    End Sub
+
+    Private Sub FillList(list As ComboBox, ParamArray names() As String)
+        list.Items.Clear()
+        For Each name As String In names
+            list.Items.Add(ResMan.GetString(name))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Edits the text font through the font dialog; cancelling changes nothing.
+    ''' </summary>
+    Private Sub ButPrjH1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Not m_blnInitDone Then Exit Sub
+        Using dlg As New FontDialog()
+            dlg.ShowColor = True
+            dlg.Font = m_obj.m_textFont.CreateFont()
+            dlg.Color = m_obj.m_textFont.col
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+
+            m_kernel.PushUndoModifyObject(m_objwrp, False)
+            Dim textFont As New CLogFont(dlg.Font.Name, -CInt(dlg.Font.Size), If(dlg.Font.Bold, 700, 400))
+            textFont.lfItalic = If(dlg.Font.Italic, 1, 0)
+            textFont.lfUnderline = If(dlg.Font.Underline, 1, 0)
+            textFont.col = dlg.Color
+            m_obj.m_textFont = textFont
+        End Using
+        RedrawObject()
+    End Sub
+
     Private Sub RedrawPage()
         m_obj.ReGenerate()
     End Sub
