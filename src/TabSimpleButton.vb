@@ -113,6 +113,7 @@ Public Class TabSimpleButton
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
 
             m_kernel.PushUndoModifyObject(m_objwrp, False)
+            ' The dialog gives points; the logical font holds pixels at 96 per inch.
             Dim textFont As New CLogFont(dlg.Font.Name, -CInt(dlg.Font.SizeInPoints * 96 / 72), If(dlg.Font.Bold, 700, 400))
             textFont.lfItalic = If(dlg.Font.Italic, 1, 0)
             textFont.lfUnderline = If(dlg.Font.Underline, 1, 0)

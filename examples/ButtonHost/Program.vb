@@ -23,7 +23,10 @@ Module Program
         Dim properties As SimpleButtonPropertyClass = button.GetPropertyClass()
         properties.Init(kernel, grid)
         grid.SelectedObject = properties
-        AddHandler grid.PropertyValueChanged, Sub() button.ReGenerate()
+        AddHandler grid.PropertyValueChanged, Sub()
+                                                  button.ReGenerate()
+                                                  tab.Reset(button, objwrp)
+                                              End Sub
 
         Dim exportButton As New Button() With {.Text = "Exporter", .Dock = DockStyle.Bottom}
         AddHandler exportButton.Click, Sub() Export(button)
