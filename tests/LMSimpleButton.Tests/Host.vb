@@ -8,6 +8,22 @@ Module Host
         Return New OBJSimpleButton(New CLMObject("SimpleButton1", 100, 84))
     End Function
 
+    ''' <summary>A button whose every setting differs from a new one's.</summary>
+    Function ButtonWithOtherSettings() As OBJSimpleButton
+        Dim button As OBJSimpleButton = NewButton()
+        button.m_text = "Contact"
+        button.m_Color = "GlobalColor3"
+        button.m_BorderColor = "Transparent"
+        button.m_BorderThickness = "4"
+        button.m_iconColor = "GlobalColor1"
+        button.m_iconClassName = "fa-star"
+        button.m_textPos = OBJSimpleButton.TextPosition.TOP
+        button.m_iconType = OBJSimpleButton.IconType.IMAGE
+        button.m_iconImgSrc = "/site/logo.png"
+        button.setButtonSize(OBJSimpleButton.ButtonSize.SMALL)
+        Return button
+    End Function
+
     ''' <summary>The exported CSS, HTML and DHTML line, each written through a KernFileIO.</summary>
     Function Export(button As OBJSimpleButton) As String()
         Dim tabIndex As Integer = 0

@@ -92,20 +92,9 @@ Public Class OBJSimpleButtonTests
 
     <Fact>
     Sub CopyFrom_TakesEverySetting()
-        Dim source As OBJSimpleButton = NewButton()
+        Dim source As OBJSimpleButton = ButtonWithOtherSettings()
         source.m_content = New LitJson.JsonData("{}")
-        source.m_Color = "GlobalColor3"
-        source.m_BorderColor = "Transparent"
-        source.m_BorderThickness = "4"
         source.m_textFont = New LMUtilRes10.CLogFont("Verdana", -14, 700)
-        source.m_iconColor = "GlobalColor1"
-        source.m_iconClassName = "fa-star"
-        source.m_textPos = OBJSimpleButton.TextPosition.TOP
-        source.m_iconType = OBJSimpleButton.IconType.IMAGE
-        source.m_iconImgSrc = "/site/logo.png"
-        source.m_iconSize = 5
-        source.m_buttonSize = 0
-        source.m_text = "Contact"
         Dim copy As OBJSimpleButton = NewButton()
 
         copy.CopyFrom(source)

@@ -122,17 +122,7 @@ Public Class TabSimpleButtonTests
     <Fact>
     Sub Reset_RefillsEveryControlFromAnotherButton()
         Using edited As New EditedButton()
-            Dim other As OBJSimpleButton = NewButton()
-            other.m_text = "Contact"
-            other.m_Color = "GlobalColor3"
-            other.m_BorderColor = "Transparent"
-            other.m_BorderThickness = "4"
-            other.m_iconColor = "GlobalColor1"
-            other.m_iconClassName = "fa-star"
-            other.m_textPos = OBJSimpleButton.TextPosition.TOP
-            other.m_iconType = OBJSimpleButton.IconType.IMAGE
-            other.m_iconImgSrc = "/site/logo.png"
-            other.setButtonSize(OBJSimpleButton.ButtonSize.SMALL)
+            Dim other As OBJSimpleButton = ButtonWithOtherSettings()
             Dim tab As TabSimpleButton = edited.Tab
 
             tab.Reset(other, other.m_objectwrp)
