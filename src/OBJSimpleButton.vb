@@ -129,7 +129,7 @@ Partial Public Class OBJSimpleButton
         resultHTML += "</button>"
 
         If Not rgbString = "" Then
-            resultHTML = "<div style='" & rgbString & ";'>" & resultHTML
+            resultHTML = "<div style='" & rgbString & ";'>" & resultHTML & "</div>"
         End If
 
         Return resultHTML
@@ -138,6 +138,7 @@ Partial Public Class OBJSimpleButton
     Public Overrides Function ExportCSSObject(fio As KernFileIO.KernFileIO, strCSSObj As String, strCSSFrame As String, userid As String, _
                                               zindex As Integer, visible As Boolean, x As Integer, y As Integer, w As Integer, h As Integer) As Boolean
         fio.WriteString(BuildCSSString(strCSSObj))
+        Return True
     End Function
 
     Protected Overloads Overrides Function BuildCSSString(Optional strCSSObj As String = "") As String

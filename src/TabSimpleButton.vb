@@ -240,6 +240,7 @@ Public Class TabSimpleButton
                                   System.Drawing.Brushes.Black, _
                                   e.Bounds.X, e.Bounds.Y + 2)
         End If
+        fontIcon.Dispose()
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IconSelectionComboBox.SelectedIndexChanged
@@ -360,8 +361,11 @@ Public Class TabSimpleButton
         m_kernel.PushUndoModifyObject(m_objwrp, False)
         setButtonSizeSelection()
         ' Index is m_iconSize minus one, so icon size 1 shows as index 0. It is read back after
-        ' setButtonSize so the icon size list follows the object.
+        ' setButtonSize so the icon size list follows the object, with its handler held off so
+        ' that it records no second undo step.
+        m_blnInitDone = False
         IconSizeSelection.SelectedIndex = m_obj.m_iconSize - 1
+        m_blnInitDone = True
 
         RedrawObject()
         ' The size may have changed, so the floating boxes around the object are placed again.

@@ -24,17 +24,17 @@ Module Host
         Return button
     End Function
 
-    ''' <summary>The exported CSS, HTML and DHTML line, each written through a KernFileIO.</summary>
+    ''' <summary>The exported CSS, HTML and DHTML line, each written through a KernFileIO that reports success.</summary>
     Function Export(button As OBJSimpleButton) As String()
         Dim tabIndex As Integer = 0
-        Dim writers As Action(Of KernFileIO.KernFileIO)() = {
-            Sub(fio) button.ExportCSSObject(fio, "", "", "", 1, True, 0, 0, 0, 0),
-            Sub(fio) button.ExportHTMLLayoutObjectPre(fio, "", "", "", "", tabIndex),
-            Sub(fio) button.ExportToDHTML(fio, "", "'SimpleButton1'")}
+        Dim writers As Func(Of KernFileIO.KernFileIO, Boolean)() = {
+            Function(fio) button.ExportCSSObject(fio, "", "", "", 1, True, 0, 0, 0, 0),
+            Function(fio) button.ExportHTMLLayoutObjectPre(fio, "", "", "", "", tabIndex),
+            Function(fio) button.ExportToDHTML(fio, "", "'SimpleButton1'")}
         Return writers.Select(Function(write)
                                   Dim file As String = IO.Path.GetTempFileName()
                                   Using fio As New KernFileIO.KernFileIO(file)
-                                      write(fio)
+                                      Assert.True(write(fio))
                                   End Using
                                   Return IO.File.ReadAllText(file)
                               End Function).ToArray()

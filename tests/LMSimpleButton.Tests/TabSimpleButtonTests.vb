@@ -96,6 +96,7 @@ Public Class TabSimpleButtonTests
 
             Assert.Equal({160, 136}, {edited.Button.m_objectwrp.width, edited.Button.m_objectwrp.height})
             Assert.Equal("Très grand", edited.Tab.IconSizeSelection.Text)
+            Assert.Equal(1, edited.Kernel.UndoCount)
         End Using
     End Sub
 
