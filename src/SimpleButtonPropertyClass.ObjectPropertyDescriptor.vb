@@ -1,6 +1,6 @@
 Imports LMWebCreatorKernelRes10
 
-#Region "按钮属性"
+#Region "Button properties"
 Partial Public Class SimpleButtonPropertyClass
        Inherits ClassBasePropertiesObject
 
