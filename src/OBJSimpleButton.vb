@@ -211,11 +211,11 @@ Partial Public Class OBJSimpleButton
 
         ' This is True only when the size is CUSTOM, so the four edge flags are set only then.
         ' Moving stays allowed for every size.
-        Dim bBtnNotCustom = Me.m_buttonSize = ButtonSize.CUSTOM
-        bLeft = bBtnNotCustom
-        bTop = bBtnNotCustom
-        bRight = bBtnNotCustom
-        bBottom = bBtnNotCustom
+        Dim bBtnCustom = Me.m_buttonSize = ButtonSize.CUSTOM
+        bLeft = bBtnCustom
+        bTop = bBtnCustom
+        bRight = bBtnCustom
+        bBottom = bBtnCustom
     End Sub
 
     Overrides Sub Destroy()

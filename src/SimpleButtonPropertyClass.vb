@@ -9,17 +9,17 @@ Partial Public Class SimpleButtonPropertyClass
     ''' <summary>
     ''' The managed button this grid edits. ButtonSize reads its m_buttonSize to pick a label.
     ''' </summary>
-    Private m_jQButton As OBJSimpleButton = Nothing
+    Private m_button As OBJSimpleButton = Nothing
 
     Private m_ResMan As System.Resources.ResourceManager = New System.Resources.ResourceManager("LMSimpleButton.strings", Me.[GetType]().Assembly)
 
     Public Sub New(objet As LMHypKernelWrp10.CLMObject, manobjet As KernelManageObject.CLMManageObject)
         MyBase.SetObjectBase(objet)
-        Me.m_jQButton = DirectCast(manobjet, OBJSimpleButton)
+        Me.m_button = DirectCast(manobjet, OBJSimpleButton)
     End Sub
 
     Public Overrides Function getPropertyDescriptor(ByRef basePropertyDescriptor As PropertyDescriptor, _object As LMHypKernelWrp10.CLMObject) As PropertyDescriptor
-        Return New ObjectPropertyDescriptor(basePropertyDescriptor, _object, Me.m_jQButton)
+        Return New ObjectPropertyDescriptor(basePropertyDescriptor, _object, Me.m_button)
     End Function
 
 
@@ -102,10 +102,10 @@ Partial Public Class SimpleButtonPropertyClass
      TypeConverterAttribute(GetType(ButtonSizeChoice))> _
     Public Property ButtonSize() As String
         Get
-            Return m_ResButtonSize(m_jQButton.m_buttonSize)
+            Return m_ResButtonSize(m_button.m_buttonSize)
         End Get
         Set(value As String)
-            m_jQButton.setButtonSize(Array.IndexOf(m_ResButtonSize, value))
+            m_button.setButtonSize(Array.IndexOf(m_ResButtonSize, value))
         End Set
     End Property
 

@@ -229,7 +229,7 @@ Public Class TabSimpleButton
         m_kernel.ReflectPropertyChange(m_objwrp.objectname)
         m_obj.ReGenerate()
     End Sub
-    Private Sub ComboBox1_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles IconSelectionComboBox.DrawItem
+    Private Sub IconSelectionComboBox_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles IconSelectionComboBox.DrawItem
         e.DrawBackground()
         Dim fontIcon As Font = New Font("FontAwesome", 16, FontStyle.Regular, GraphicsUnit.Point, 0)
         ' Index is -1 when there is no item to draw.
@@ -243,7 +243,7 @@ Public Class TabSimpleButton
         fontIcon.Dispose()
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IconSelectionComboBox.SelectedIndexChanged
+    Private Sub IconSelectionComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IconSelectionComboBox.SelectedIndexChanged
         If Not m_blnInitDone Then Exit Sub
         m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_obj.m_iconClassName = IconSelectionComboBox.SelectedItem.Name
