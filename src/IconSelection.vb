@@ -28,7 +28,7 @@ Public Class IconSelection
     Public Overrides Function ToString() As String
         ' Value is read as hex digits behind a leading F. For example, "007" gives &HF007 (61447),
         ' the character U+F007. Non-hex text makes CInt throw.
-        Return Char.ConvertFromUtf32(CInt("&HF" + Me.Value)).ToString
+        Return Char.ConvertFromUtf32(CInt("&HF" + Me.Value))
     End Function
 
 End Class

@@ -66,13 +66,10 @@ Partial Public Class OBJSimpleButton
     Public m_iconClassName As String = "fa-user"
 
     Public m_textPos As TextPosition = TextPosition.BOTTOM
-    ''' <summary>
-    ''' 1 is IconType.ICON. Both sizes below start at 3, which is NORMAL.
-    ''' </summary>
-    Public m_iconType As IconType = 1
+    Public m_iconType As IconType = IconType.ICON
     Public m_iconImgSrc As String = ""
-    Public m_iconSize As Integer = 3
-    Public m_buttonSize As Integer = 3
+    Public m_iconSize As Integer = IconSize.NORMAL
+    Public m_buttonSize As Integer = ButtonSize.NORMAL
     Public m_text As String = ""
 
     Public Sub New(objwrp As LMHypKernelWrp10.CLMObject)
@@ -144,7 +141,7 @@ Partial Public Class OBJSimpleButton
     Protected Overloads Overrides Function BuildCSSString(Optional strCSSObj As String = "") As String
         ' When no rule is given, an empty #ObjectName rule is seeded for updateStrCSSObj to fill.
         If strCSSObj = "" Then
-            strCSSObj = "#" & Me.ObjectName & "{ }" & Chr(13) & Chr(10)
+            strCSSObj = "#" & Me.ObjectName & "{ }" & vbCrLf
         End If
 
         Dim propertiesDict As New Dictionary(Of String, String)
@@ -166,20 +163,20 @@ Partial Public Class OBJSimpleButton
         ' 0, 0) gives rgb(255, 0, 0); text-shadow: 0 0px.
         propertiesDict.Add("color", "rgb(" & m_textFont.col.R & ", " & m_textFont.col.G & ", " & m_textFont.col.B & "); text-shadow: 0 0px")
 
-        strCSSObj = Me.updateStrCSSObj(strCSSObj, propertiesDict, Nothing) & Chr(13) & Chr(10)
-        strCSSObj += getCSSBgColor() & Chr(13) & Chr(10)
+        strCSSObj = Me.updateStrCSSObj(strCSSObj, propertiesDict, Nothing) & vbCrLf
+        strCSSObj += getCSSBgColor() & vbCrLf
 
         If m_iconType = IconType.ICON Then
-            strCSSObj += getCSSIconBgColor() & Chr(13) & Chr(10)
+            strCSSObj += getCSSIconBgColor() & vbCrLf
         ElseIf m_iconType = IconType.IMAGE Then
             ' Both limits use the same width, so the image fits a square. A size missing from
             ' iconImgWidths throws KeyNotFoundException.
             strCSSObj += "#" & Me.ObjectName & " > div > img {max-width: " & iconImgWidths(CType(m_iconSize, IconSize)) & "px; max-height: " & iconImgWidths(CType(m_iconSize, IconSize)) & "px;}"
         End If
 
-        strCSSObj += getCSSBorder() & Chr(13) & Chr(10)
+        strCSSObj += getCSSBorder() & vbCrLf
         ' Removes the browser focus outline from the button.
-        strCSSObj += "#" & Me.ObjectName & ":focus {outline:0}" & Chr(13) & Chr(10)
+        strCSSObj += "#" & Me.ObjectName & ":focus {outline:0}" & vbCrLf
 
 
         Return strCSSObj
@@ -202,7 +199,7 @@ Partial Public Class OBJSimpleButton
     End Function
 
     Overrides Function GetPropertyClass() As Object
-        Return CObj(Me.m_netcomclass)
+        Return Me.m_netcomclass
     End Function
 
     Overrides Sub GetAnchorFlags(ByRef bMove As Boolean, ByRef bForceProportional As Boolean, ByRef bLeft As Boolean, ByRef bTop As Boolean, ByRef bRight As Boolean, ByRef bBottom As Boolean)

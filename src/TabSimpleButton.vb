@@ -160,7 +160,6 @@ Public Class TabSimpleButton
     End Sub
 
     Private Sub setButtonSizeSelection()
-        Dim val As String = ""
         Dim value As Integer = 0
         ' The size is matched on the displayed resource text, so the list items must equal these
         ' strings. If none matches, value stays 0.
